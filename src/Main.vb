@@ -241,7 +241,7 @@ Public Class Main
 
     ''' <summary>
     ''' With UseShellExecute set to False, WorkingDirectory is used as given, and here it is the
-    ''' folder of the program. Programme must contain a backslash, or Remove(-1) throws.
+    ''' folder of the program. Programme must contain a directory separator, or Remove(-1) throws.
     ''' </summary>
     Private Function Infos_processus(ByVal Programme As String, ByVal Parametres As String) As ProcessStartInfo
         Dim Infos As ProcessStartInfo
@@ -250,7 +250,7 @@ Public Class Main
         Infos.UseShellExecute = False
 
         'Indiquer le bon dossier de travail
-        Infos.WorkingDirectory = Programme.Remove(Programme.LastIndexOf("\"))
+        Infos.WorkingDirectory = Programme.Remove(Programme.LastIndexOf(IO.Path.DirectorySeparatorChar))
 
         Return Infos
     End Function
@@ -338,8 +338,9 @@ Public Class Main
 
         'Remplissage de la grille :
         'D'abord dans l'ordre croissant de création de la clé de registre :
-        For Each key In Cle_Registre_RS.GetValueNames
-            ' Rows follow the order returned by GetValueNames. bt_OK_Click deletes and rewrites
+        For Each key In Cle_Registre_RS.GetValueNames.OrderBy(Function(nom) Val(Mid(nom, 7)))
+            ' Rows follow the number after "Chemin" (Chemin0, Chemin1, ... Chemin10), since
+            ' GetValueNames may return the values in any order. bt_OK_Click deletes and rewrites
             ' every Chemin value in grid order to keep that order.
             If key.ToLower Like "chemin*" Then
                 ' Paths whose file no longer exists are skipped without notice, and the next save
@@ -437,10 +438,10 @@ Public Class Main
                 For Each fichier In ListeFichiers
                     ' EndsWith is case-sensitive here, so a name ending in ".SCR" is not added.
                     If IO.File.Exists(fichier) And fichier.EndsWith(".scr") Then
-                        ' The text after the last backslash of this program's path, backslash
-                        ' included, is searched for in the dropped path. Any path containing it is
-                        ' refused.
-                        If fichier.Contains(Application.ExecutablePath.Remove(0, Application.ExecutablePath.LastIndexOf("\"))) Then
+                        ' The text after the last directory separator of this program's path,
+                        ' separator included, is searched for in the dropped path. Any path
+                        ' containing it is refused.
+                        If fichier.Contains(Application.ExecutablePath.Remove(0, Application.ExecutablePath.LastIndexOf(IO.Path.DirectorySeparatorChar))) Then
                             MsgBox(Erreur_abyme, MsgBoxStyle.Exclamation)
                         Else
                             Grille.Rows.Insert(Info.RowIndex, definir_image(fichier, False), fichier)
@@ -450,7 +451,7 @@ Public Class Main
             Else
                 For Each fichier_unique In ListeFichiers
                     If IO.File.Exists(fichier_unique) And fichier_unique.EndsWith(".scr") Then
-                        If fichier_unique.Contains(Application.ExecutablePath.Remove(0, Application.ExecutablePath.LastIndexOf("\"))) Then
+                        If fichier_unique.Contains(Application.ExecutablePath.Remove(0, Application.ExecutablePath.LastIndexOf(IO.Path.DirectorySeparatorChar))) Then
                             MsgBox(Erreur_abyme, MsgBoxStyle.Exclamation)
                         Else
                             Grille.Rows.Add(definir_image(fichier_unique, False), fichier_unique)
@@ -578,7 +579,7 @@ Public Class Main
         If Charger_scr.ShowDialog() = Windows.Forms.DialogResult.OK Then
             If Me.Grille.SelectedRows.Count > 0 Then
                 For Each Fichier As String In Charger_scr.FileNames
-                    If Fichier.Contains(Application.ExecutablePath.Remove(0, Application.ExecutablePath.LastIndexOf("\"))) Then
+                    If Fichier.Contains(Application.ExecutablePath.Remove(0, Application.ExecutablePath.LastIndexOf(IO.Path.DirectorySeparatorChar))) Then
                         MsgBox(Erreur_abyme, MsgBoxStyle.Exclamation)
                     Else
                         ' The new row goes before the selected row.
@@ -587,7 +588,7 @@ Public Class Main
                 Next
             Else
                 For Each Fichier As String In Charger_scr.FileNames
-                    If Fichier.Contains(Application.ExecutablePath.Remove(0, Application.ExecutablePath.LastIndexOf("\"))) Then
+                    If Fichier.Contains(Application.ExecutablePath.Remove(0, Application.ExecutablePath.LastIndexOf(IO.Path.DirectorySeparatorChar))) Then
                         MsgBox(Erreur_abyme, MsgBoxStyle.Exclamation)
                     Else
                         Grille.Rows.Add(definir_image(Fichier, False), Fichier)

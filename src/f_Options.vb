@@ -93,7 +93,7 @@ Public Class f_Options
 
         'Mémorisation dans le registre
         Dim Regedit As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("Software\" & _
-            "Springs\Random Screensaver", True)
+            "Kestrel\Random Screensaver", True)
         ' Aleatoire is not edited on this form, but its current setting is written too, so the
         ' registry key holds all four values together.
         Regedit.SetValue("Aleatoire", My.Settings.Aleatoire)

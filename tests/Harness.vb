@@ -1,0 +1,99 @@
+''' <summary>
+''' What the tests share: the program's registry key, stand-in screensavers that record how they
+''' were started, the built program, its settings window and the dialogs that it opens.
+''' </summary>
+Module Harness
+    Public Const Chemin_registre As String = "Software\Kestrel\Random Screensaver"
+    Public ReadOnly Dossier As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "rs2-" & Guid.NewGuid().ToString("N"))).FullName
+    Public ReadOnly Journal As String = Path.Combine(Dossier, "launches.log")
+
+    ''' <summary>Empties the key and the journal, then writes the name/value pairs given.</summary>
+    Public Sub Reset(ParamArray valeurs() As Object)
+        Registry.CurrentUser.DeleteSubKeyTree(Chemin_registre, False)
+        Using cle = Registry.CurrentUser.CreateSubKey(Chemin_registre)
+            For i = 0 To valeurs.Length - 1 Step 2
+                cle.SetValue(valeurs(i), valeurs(i + 1))
+            Next
+        End Using
+        File.Delete(Journal)
+    End Sub
+
+    Public Function Valeurs() As Dictionary(Of String, String)
+        Using cle = Registry.CurrentUser.OpenSubKey(Chemin_registre)
+            Return cle.GetValueNames().ToDictionary(Function(n) n, Function(n) cle.GetValue(n).ToString())
+        End Using
+    End Function
+
+    ''' <summary>A stand-in screensaver that appends "name arguments working-folder" to the journal.</summary>
+    Public Function Scr(nom As String, Optional dossier_scr As String = Nothing) As String
+        Dim fichier = Path.Combine(If(dossier_scr, Dossier), nom & ".scr")
+        File.WriteAllText(fichier, "#!/bin/sh" & vbLf & "echo """ & nom & " $* $(pwd)"" >> '" & Journal & "'" & vbLf)
+        Process.Start("chmod", "+x """ & fichier & """").WaitForExit()
+        Return fichier
+    End Function
+
+    ''' <summary>The journal's lines once it holds at least n of them (or after 10 s).</summary>
+    Public Function Lancements(Optional n As Integer = 1) As String()
+        Dim lignes As String() = {}
+        For essai = 1 To 100
+            If File.Exists(Journal) Then lignes = File.ReadAllLines(Journal)
+            If lignes.Length >= n Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Return lignes
+    End Function
+
+    ''' <summary>Starts the built program with the arguments given.</summary>
+    Public Function Lancer(arguments As String) As Process
+        Dim exe = GetType(Main).Assembly.Location
+        Return Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & arguments) With {.UseShellExecute = False})
+    End Function
+
+    ''' <summary>The settings window, loaded and shown as the program shows it with no argument.</summary>
+    Public Function Ouvrir() As Main
+        Dim f As New Main()
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>A control or component of a form, by its name in the designer.</summary>
+    Public Function Champ(Of T)(f As Form, nom As String) As T
+        Return CType(f.GetType().GetProperty(nom, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), T)
+    End Function
+
+    Public Function Lignes(f As Main) As String()
+        Return Champ(Of DataGridView)(f, "Grille").Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value.ToString()).ToArray()
+    End Function
+
+    ''' <summary>A key pressed in the list, through the grid's KeyDown event.</summary>
+    Public Sub Touche(f As Main, touches As Keys)
+        Dim grille = Champ(Of DataGridView)(f, "Grille")
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grille, {New KeyEventArgs(touches)})
+    End Sub
+
+    Public Sub Cliquer(f As Form, nom As String)
+        CType(f.Controls.Find(nom, True)(0), Button).PerformClick()
+    End Sub
+
+    ''' <summary>Runs reponse on the next form that opens (message box, file dialog, Options).</summary>
+    Public Sub Dialogue(reponse As Action(Of Form))
+        Dim ouvertes = Application.OpenForms.Cast(Of Form).ToList()
+        Dim minuterie As New Timer With {.Interval = 100}
+        AddHandler minuterie.Tick, Sub()
+                                       Dim d = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso Not ouvertes.Contains(x))
+                                       If d Is Nothing Then Exit Sub
+                                       minuterie.Dispose()
+                                       reponse(d)
+                                   End Sub
+        minuterie.Start()
+    End Sub
+
+    ''' <summary>Answers the next file dialog with these files, typed as a user types them.</summary>
+    Public Sub Choisir(ParamArray fichiers() As String)
+        Dialogue(Sub(d)
+                     d.ActiveControl.Text = String.Join(" ", fichiers.Select(Function(x) """" & x & """"))
+                     CType(d.AcceptButton, Button).PerformClick()
+                 End Sub)
+    End Sub
+End Module
