@@ -634,7 +634,7 @@ Public Class Main
         Grille.Rows.InsertCopy(Index, Index - 1) 'Insertion ligne n avant ligne n-1
         Grille.Rows.Item(Index - 1).Cells(0).Value = Grille.Rows.Item(Index + 1).Cells(0).Value
         Grille.Rows.Item(Index - 1).Cells(1).Value = Grille.Rows.Item(Index + 1).Cells(1).Value
-        Grille.Rows.Item(Index - 1).Selected = True
+        Grille.CurrentCell = Grille.Rows.Item(Index - 1).Cells(1)
         Grille.Rows.RemoveAt(Index + 1)
 
     End Sub
@@ -649,7 +649,7 @@ Public Class Main
         Grille.Rows.InsertCopy(Index, Index + 2) 'Insertion ligne n après ligne n+1
         Grille.Rows.Item(Index + 2).Cells(0).Value = Grille.Rows.Item(Index).Cells(0).Value
         Grille.Rows.Item(Index + 2).Cells(1).Value = Grille.Rows.Item(Index).Cells(1).Value
-        Grille.Rows.Item(Index + 2).Selected = True
+        Grille.CurrentCell = Grille.Rows.Item(Index + 2).Cells(1)
         Grille.Rows.RemoveAt(Index)
 
     End Sub

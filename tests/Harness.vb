@@ -89,6 +89,11 @@ Module Harness
         minuterie.Start()
     End Sub
 
+    ''' <summary>The text of a message box (Mono draws it on the form itself).</summary>
+    Public Function Texte(boite As Form) As String
+        Return boite.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(boite).ToString()
+    End Function
+
     ''' <summary>Answers the next file dialog with these files, typed as a user types them.</summary>
     Public Sub Choisir(ParamArray fichiers() As String)
         Dialogue(Sub(d)

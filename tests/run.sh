@@ -8,7 +8,8 @@ gcc -shared -fPIC -o stubs/libshell32.so stubs/shell32.c
 runner="$(dotnet nuget locals global-packages --list | sed 's/^[^:]*: *//')/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 home="$(mktemp -d)"
 Xvfb -displayfd 3 -screen 0 1280x1024x24 -nolisten tcp 3>"$home/display" 2>/dev/null &
-trap 'kill $!' EXIT
+xvfb=$!
+trap 'kill $xvfb; wait $xvfb' EXIT
 while [ ! -s "$home/display" ]; do sleep 0.1; done
 DISPLAY=":$(cat "$home/display")" HOME="$home" LD_LIBRARY_PATH="$PWD/stubs" MONO_IOMAP=all \
     mono "$runner" tests/bin/Debug/net48/RandomScreensaver2.Tests.dll -appdomains denied -parallel none -noshadow "$@"

@@ -1,0 +1,111 @@
+''' <summary>The settings window's list: add, drop, modify, remove, move, preview, settings.</summary>
+Public Class EditTests
+    <Fact>
+    Public Sub Add_inserts_before_the_selected_row_or_appends_and_refuses_the_program_itself()
+        Reset("Chemin0", Scr("alpha"), "Chemin1", Scr("beta"))
+        Using f = Ouvrir()
+            Choisir(Scr("gamma"), Scr("delta"))
+            Cliquer(f, "bt_Ajouter")
+            Assert.Equal({Scr("alpha"), Scr("beta"), Scr("gamma"), Scr("delta")}, Lignes(f))
+            Dim grille = Champ(Of DataGridView)(f, "Grille")
+            grille.CurrentCell = grille.Rows(1).Cells(1)
+            Choisir(Scr("epsilon"))
+            Touche(f, Keys.Control Or Keys.A)
+            Assert.Equal({Scr("alpha"), Scr("epsilon"), Scr("beta"), Scr("gamma"), Scr("delta")}, Lignes(f))
+            Dim soi = Scr(Path.GetFileName(Application.ExecutablePath), Directory.CreateDirectory(Path.Combine(Dossier, "copie")).FullName)
+            Dim message = ""
+            Dialogue(Sub(d)
+                         d.ActiveControl.Text = soi
+                         Dialogue(Sub(m)
+                                      message = Texte(m)
+                                      m.Close()
+                                  End Sub)
+                         CType(d.AcceptButton, Button).PerformClick()
+                     End Sub)
+            Cliquer(f, "bt_Ajouter")
+            Assert.Equal(5, Lignes(f).Length)
+            Assert.StartsWith("You cannot add Random Screensaver itself", message)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A_dropped_screensaver_goes_in_at_the_row_under_the_mouse_or_at_the_end()
+        Reset("Chemin0", Scr("alpha"), "Chemin1", Scr("beta"))
+        Using f = Ouvrir()
+            Dim grille = Champ(Of DataGridView)(f, "Grille")
+            Dim lacher = Sub(fichier As String, y As Integer)
+                             Cursor.Position = grille.PointToScreen(New Point(60, y))
+                             Dim donnees As New DataObject(DataFormats.FileDrop, New String() {fichier})
+                             GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grille, {New DragEventArgs(donnees, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
+                         End Sub
+            lacher(Scr("gamma"), grille.GetRowDisplayRectangle(1, False).Top + 5)
+            lacher(Scr("delta"), grille.Height - 5)
+            File.WriteAllText(Path.Combine(Dossier, "notes.txt"), "")
+            lacher(Path.Combine(Dossier, "notes.txt"), 5)
+            Assert.Equal({Scr("alpha"), Scr("gamma"), Scr("beta"), Scr("delta")}, Lignes(f))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Modify_replaces_the_selected_entry_and_Remove_deletes_it_unless_refused()
+        Reset("Chemin0", Scr("alpha"), "Chemin1", Scr("beta"), "Confirmation", True)
+        Using f = Ouvrir()
+            Dim grille = Champ(Of DataGridView)(f, "Grille")
+            grille.CurrentCell = grille.Rows(0).Cells(1)
+            Choisir(Scr("gamma"))
+            Cliquer(f, "bt_Modifier")
+            Assert.Equal({Scr("gamma"), Scr("beta")}, Lignes(f))
+            Dim question = ""
+            Dialogue(Sub(m)
+                         question = Texte(m)
+                         m.DialogResult = DialogResult.No
+                     End Sub)
+            Touche(f, Keys.Delete)
+            Assert.Equal("Remove the screensaver from the list, are you sure?", question)
+            Assert.Equal(2, grille.Rows.Count)
+            Dialogue(Sub(m) m.DialogResult = DialogResult.Yes)
+            Cliquer(f, "bt_Supprimer")
+            Assert.Equal({Scr("beta")}, Lignes(f))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Moves_follow_the_selected_row_and_the_buttons_follow_its_position()
+        Reset("Chemin0", Scr("alpha"), "Chemin1", Scr("beta"), "Chemin2", Scr("gamma"))
+        Using f = Ouvrir()
+            Dim grille = Champ(Of DataGridView)(f, "Grille")
+            Dim haut = Champ(Of Button)(f, "bt_Monter"), bas = Champ(Of Button)(f, "bt_Descendre")
+            grille.CurrentCell = grille.Rows(1).Cells(1)
+            Assert.True(haut.Enabled And bas.Enabled)
+            Cliquer(f, "bt_Descendre")
+            Assert.Equal({Scr("alpha"), Scr("gamma"), Scr("beta")}, Lignes(f))
+            Assert.True(haut.Enabled)
+            Assert.False(bas.Enabled)
+            Touche(f, Keys.Control Or Keys.T)
+            Assert.Equal({Scr("beta"), Scr("alpha"), Scr("gamma")}, Lignes(f))
+            Assert.False(haut.Enabled)
+            Cliquer(f, "bt_Monter")
+            Touche(f, Keys.Control Or Keys.D)
+            Assert.Equal({Scr("alpha"), Scr("beta"), Scr("gamma")}, Lignes(f))
+            grille.CurrentCell = grille.Rows(0).Cells(1)
+            Touche(f, Keys.Control Or Keys.B)
+            Assert.Equal({Scr("beta"), Scr("gamma"), Scr("alpha")}, Lignes(f))
+            Touche(f, Keys.Control Or Keys.U)
+            Assert.Equal({Scr("beta"), Scr("alpha"), Scr("gamma")}, Lignes(f))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Preview_and_Settings_start_the_selected_screensaver_in_its_own_folder()
+        Dim dossier_scr = Directory.CreateDirectory(Path.Combine(Dossier, "ailleurs")).FullName
+        Reset("Chemin0", Scr("alpha"), "Chemin1", Scr("beta", dossier_scr))
+        Using f = Ouvrir()
+            Dim grille = Champ(Of DataGridView)(f, "Grille")
+            grille.CurrentCell = grille.Rows(1).Cells(1)
+            Cliquer(f, "bt_Apercu")
+            Lancements(1)
+            Touche(f, Keys.Control Or Keys.S)
+            Assert.Equal({"beta /s " & dossier_scr, "beta /c " & dossier_scr}, Lancements(2))
+        End Using
+    End Sub
+End Class
