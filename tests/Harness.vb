@@ -18,10 +18,16 @@ Module Harness
         File.Delete(Journal)
     End Sub
 
-    Public Function Valeurs() As Dictionary(Of String, String)
+    ''' <summary>The key's values as sorted "name=value" lines.</summary>
+    Public Function Valeurs() As String()
         Using cle = Registry.CurrentUser.OpenSubKey(Chemin_registre)
-            Return cle.GetValueNames().ToDictionary(Function(n) n, Function(n) cle.GetValue(n).ToString())
+            Return cle.GetValueNames().OrderBy(Function(n) n).Select(Function(n) n & "=" & cle.GetValue(n).ToString()).ToArray()
         End Using
+    End Function
+
+    ''' <summary>The program's My.Settings.</summary>
+    Public Function Reglages() As Configuration.ApplicationSettingsBase
+        Return GetType(Main).Assembly.GetType("Random_Screensaver_2.My.MySettings").GetProperty("Default").GetValue(Nothing)
     End Function
 
     ''' <summary>A stand-in screensaver that appends "name arguments working-folder" to the journal.</summary>

@@ -1,0 +1,80 @@
+''' <summary>The Options dialog, the launch order box, the language and the window's size.</summary>
+Public Class OptionsTests
+    ''' <summary>Opens Options with Ctrl+O, notes its three boxes, then lets reponse answer it.</summary>
+    Private Shared Function Options(f As Main, reponse As Action(Of Form)) As String
+        Dim cases = ""
+        Dialogue(Sub(d)
+                     cases = String.Join(" ", {"ca_Confirmation", "ca_Icones", "ca_Autosize"}.Select(Function(n) CType(d.Controls.Find(n, True)(0), CheckBox).Checked))
+                     reponse(d)
+                 End Sub)
+        Touche(f, Keys.Control Or Keys.O)
+        Return cases
+    End Function
+
+    <Fact>
+    Public Sub Options_start_from_the_settings_OK_saves_them_for_the_next_start_and_Cancel_keeps_nothing()
+        Reset("Chemin0", Scr("alpha"), "Confirmation", True)
+        Using f = Ouvrir()
+            Assert.Equal("True True False", Options(f, Sub(d)
+                                                        CType(d.Controls.Find("ca_Icones", True)(0), CheckBox).Checked = False
+                                                        CType(d.Controls.Find("ca_Autosize", True)(0), CheckBox).Checked = True
+                                                        Cliquer(d, "bt_OK")
+                                                    End Sub))
+            Assert.False(Champ(Of DataGridView)(f, "Grille").Columns(0).Visible)
+        End Using
+        Dim enregistrees = Valeurs()
+        Assert.Equal({"Aleatoire=2", "Autosize=True", "Chemin0=" & Scr("alpha"), "Confirmation=True", "Icones=False"}, enregistrees)
+        Using f = Ouvrir()
+            Assert.Equal("True False True", Options(f, Sub(d)
+                                                        CType(d.Controls.Find("ca_Confirmation", True)(0), CheckBox).Checked = False
+                                                        Cliquer(d, "bt_Annuler")
+                                                    End Sub))
+        End Using
+        Assert.Equal(enregistrees, Valeurs())
+    End Sub
+
+    <Fact>
+    Public Sub The_launch_order_box_describes_each_order()
+        Reset()
+        Using f = Ouvrir()
+            Dim ordre = Champ(Of ComboBox)(f, "Ordre")
+            For Each debut In {"Sequence:", "Random (filtered):", "Random:"}
+                ordre.SelectedIndex = Array.IndexOf({"Sequence:", "Random (filtered):", "Random:"}, debut)
+                Assert.StartsWith(debut, Champ(Of ToolTip)(f, "Descriptions").GetToolTip(Champ(Of PictureBox)(f, "Info_ordre")))
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A_French_locale_keeps_the_French_texts_and_any_other_shows_the_English_ones()
+        Dim textes = Function()
+                         Using f = Ouvrir()
+                             Dim options = ""
+                             Dialogue(Sub(d)
+                                          options = d.Controls.Find("ca_Icones", True)(0).Text
+                                          Cliquer(d, "bt_Annuler")
+                                      End Sub)
+                             Touche(f, Keys.Control Or Keys.O)
+                             Return Champ(Of Button)(f, "bt_Ajouter").Text & " | " & options
+                         End Using
+                     End Function
+        Reset()
+        Reglages()("FRA") = True
+        Registry.CurrentUser.CreateSubKey("Control Panel\International").SetValue("LocaleName", "fr-FR")
+        Try
+            Assert.Equal("Ajouter... | Afficher les icônes des écrans de veille", textes())
+        Finally
+            Registry.CurrentUser.DeleteSubKeyTree("Control Panel", False)
+        End Try
+        Assert.Equal("Add... | Show screensavers icons", textes())
+        Assert.False(Reglages()("FRA"))
+    End Sub
+
+    <Fact>
+    Public Sub Autosize_fits_the_window_height_to_the_rows()
+        Reset("Chemin0", Scr("alpha"), "Chemin1", Scr("beta"), "Chemin2", Scr("gamma"), "Autosize", True)
+        Using f = Ouvrir()
+            Assert.Equal(f.MinimumSize.Height + 2 * 19, f.Height)
+        End Using
+    End Sub
+End Class
