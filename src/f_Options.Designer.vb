@@ -96,6 +96,7 @@ Partial Class f_Options
         'bt_OK
         '
         Me.bt_OK.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.bt_OK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.bt_OK.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.bt_OK.Location = New System.Drawing.Point(176, 244)
         Me.bt_OK.Name = "bt_OK"

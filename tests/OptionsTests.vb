@@ -21,6 +21,7 @@ Public Class OptionsTests
                                                         Cliquer(d, "bt_OK")
                                                     End Sub))
             Assert.False(Champ(Of DataGridView)(f, "Grille").Columns(0).Visible)
+            Assert.True(f.Enabled)
         End Using
         Dim enregistrees = Valeurs()
         Assert.Equal({"Aleatoire=2", "Autosize=True", "Chemin0=" & Scr("alpha"), "Confirmation=True", "Icones=False"}, enregistrees)
