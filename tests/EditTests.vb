@@ -36,7 +36,7 @@ Public Class EditTests
             Dim lacher = Sub(fichier As String, y As Integer)
                              Cursor.Position = grille.PointToScreen(New Point(60, y))
                              Dim donnees As New DataObject(DataFormats.FileDrop, New String() {fichier})
-                             GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grille, {New DragEventArgs(donnees, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
+                             Evenement(grille, "OnDragDrop", New DragEventArgs(donnees, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
                          End Sub
             lacher(Scr("gamma"), grille.GetRowDisplayRectangle(1, False).Top + 5)
             lacher(Scr("delta"), grille.Height - 5)
@@ -106,6 +106,29 @@ Public Class EditTests
             Lancements(1)
             Touche(f, Keys.Control Or Keys.S)
             Assert.Equal({"beta /s " & dossier_scr, "beta /c " & dossier_scr}, Lancements(2))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub The_right_click_menu_selects_the_row_under_the_mouse_and_shows_what_applies_to_it()
+        Reset("Chemin0", Scr("alpha"), "Chemin1", Scr("beta"))
+        Using f = Ouvrir()
+            Dim grille = Champ(Of DataGridView)(f, "Grille")
+            Dim menu = Function(nom As String) Champ(Of MenuItem)(f, nom)
+            Dim clic_droit = Sub(y As Integer)
+                                 Cursor.Position = grille.PointToScreen(New Point(60, y))
+                                 ' The menu stays open until a click elsewhere closes it, as a user does.
+                                 Process.Start("xdotool", "sleep 1 mousemove 5 5 click 1")
+                                 Evenement(grille, "OnMouseClick", New MouseEventArgs(MouseButtons.Right, 1, 60, y, 0))
+                             End Sub
+            clic_droit(grille.GetRowDisplayRectangle(1, False).Top + 5)
+            Assert.Equal(1, grille.SelectedRows(0).Index)
+            Assert.True(menu("Menu_Top").Visible And menu("Menu_Top").Enabled)
+            Assert.False(menu("Menu_Bottom").Enabled)
+            clic_droit(grille.Height - 5)
+            Assert.Empty(grille.SelectedRows)
+            Assert.False(menu("Menu_Supprimer").Visible)
+            Assert.True(menu("Menu_Ajouter").Visible)
         End Using
     End Sub
 End Class

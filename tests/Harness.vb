@@ -72,10 +72,14 @@ Module Harness
         Return Champ(Of DataGridView)(f, "Grille").Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value.ToString()).ToArray()
     End Function
 
+    ''' <summary>Raises an event of a control as Windows Forms raises it (OnKeyDown, OnDragDrop...).</summary>
+    Public Sub Evenement(controle As Control, methode As String, args As EventArgs)
+        GetType(Control).GetMethod(methode, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(controle, {args})
+    End Sub
+
     ''' <summary>A key pressed in the list, through the grid's KeyDown event.</summary>
     Public Sub Touche(f As Main, touches As Keys)
-        Dim grille = Champ(Of DataGridView)(f, "Grille")
-        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grille, {New KeyEventArgs(touches)})
+        Evenement(Champ(Of DataGridView)(f, "Grille"), "OnKeyDown", New KeyEventArgs(touches))
     End Sub
 
     Public Sub Cliquer(f As Form, nom As String)
