@@ -118,8 +118,9 @@ Public Class EditTests
             Dim clic_droit = Sub(y As Integer)
                                  Cursor.Position = grille.PointToScreen(New Point(60, y))
                                  ' The menu stays open until a click elsewhere closes it, as a user does.
-                                 Process.Start("xdotool", "sleep 1 mousemove 5 5 click 1")
+                                 Dim fermer = Process.Start("xdotool", "sleep 1 mousemove 5 5 click 1")
                                  Evenement(grille, "OnMouseClick", New MouseEventArgs(MouseButtons.Right, 1, 60, y, 0))
+                                 fermer.WaitForExit()
                              End Sub
             clic_droit(grille.GetRowDisplayRectangle(1, False).Top + 5)
             Assert.Equal(1, grille.SelectedRows(0).Index)
