@@ -34,9 +34,8 @@ Public Class EditTests
         Using f = Ouvrir()
             Dim grille = Champ(Of DataGridView)(f, "Grille")
             Dim lacher = Sub(fichier As String, y As Integer)
-                             Cursor.Position = grille.PointToScreen(New Point(60, y))
                              Dim donnees As New DataObject(DataFormats.FileDrop, New String() {fichier})
-                             Evenement(grille, "OnDragDrop", New DragEventArgs(donnees, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+                             Sous_la_souris(grille, y, "OnDragDrop", New DragEventArgs(donnees, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
                          End Sub
             lacher(Scr("gamma"), grille.GetRowDisplayRectangle(1, False).Top + 5)
             lacher(Scr("delta"), grille.Height - 5)
@@ -116,10 +115,9 @@ Public Class EditTests
             Dim grille = Champ(Of DataGridView)(f, "Grille")
             Dim menu = Function(nom As String) Champ(Of MenuItem)(f, nom)
             Dim clic_droit = Sub(y As Integer)
-                                 Cursor.Position = grille.PointToScreen(New Point(60, y))
                                  ' The menu stays open until a click elsewhere closes it, as a user does.
                                  Dim fermer = Process.Start("xdotool", "sleep 1 mousemove 5 5 click 1")
-                                 Evenement(grille, "OnMouseClick", New MouseEventArgs(MouseButtons.Right, 1, 60, y, 0))
+                                 Sous_la_souris(grille, y, "OnMouseClick", New MouseEventArgs(MouseButtons.Right, 1, 60, y, 0))
                                  fermer.WaitForExit()
                              End Sub
             clic_droit(grille.GetRowDisplayRectangle(1, False).Top + 5)

@@ -77,6 +77,12 @@ Module Harness
         GetType(Control).GetMethod(methode, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(controle, {args})
     End Sub
 
+    ''' <summary>Raises a grid event with the mouse over the grid at height y, where the program looks.</summary>
+    Public Sub Sous_la_souris(grille As DataGridView, y As Integer, methode As String, args As EventArgs)
+        Cursor.Position = grille.PointToScreen(New Point(60, y))
+        Evenement(grille, methode, args)
+    End Sub
+
     ''' <summary>A key pressed in the list, through the grid's KeyDown event.</summary>
     Public Sub Touche(f As Main, touches As Keys)
         Evenement(Champ(Of DataGridView)(f, "Grille"), "OnKeyDown", New KeyEventArgs(touches))
