@@ -33,6 +33,7 @@ Module Harness
     ''' <summary>A stand-in screensaver that appends "name arguments working-folder" to the journal.</summary>
     Public Function Scr(nom As String, Optional dossier_scr As String = Nothing) As String
         Dim fichier = Path.Combine(If(dossier_scr, Dossier), nom & ".scr")
+        If File.Exists(fichier) Then Return fichier
         File.WriteAllText(fichier, "#!/bin/sh" & vbLf & "echo """ & nom & " $* $(pwd)"" >> '" & Journal & "'" & vbLf)
         Process.Start("chmod", "+x """ & fichier & """").WaitForExit()
         Return fichier
@@ -71,6 +72,12 @@ Module Harness
     Public Function Lignes(f As Main) As String()
         Return Champ(Of DataGridView)(f, "Grille").Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value.ToString()).ToArray()
     End Function
+
+    ''' <summary>Selects a row of the list as a click on it does (the current cell moves there).</summary>
+    Public Sub Selectionner(f As Main, ligne As Integer)
+        Dim grille = Champ(Of DataGridView)(f, "Grille")
+        grille.CurrentCell = grille.Rows(ligne).Cells(1)
+    End Sub
 
     ''' <summary>Raises an event of a control as Windows Forms raises it (OnKeyDown, OnDragDrop...).</summary>
     Public Sub Evenement(controle As Control, methode As String, args As EventArgs)

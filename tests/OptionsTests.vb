@@ -4,7 +4,7 @@ Public Class OptionsTests
     Private Shared Function Options(f As Main, reponse As Action(Of Form)) As String
         Dim cases = ""
         Dialogue(Sub(d)
-                     cases = String.Join(" ", {"ca_Confirmation", "ca_Icones", "ca_Autosize"}.Select(Function(n) CType(d.Controls.Find(n, True)(0), CheckBox).Checked))
+                     cases = String.Join(" ", {"ca_Confirmation", "ca_Icones", "ca_Autosize"}.Select(Function(n) Champ(Of CheckBox)(d, n).Checked))
                      reponse(d)
                  End Sub)
         Touche(f, Keys.Control Or Keys.O)
@@ -16,8 +16,8 @@ Public Class OptionsTests
         Reset("Chemin0", Scr("alpha"), "Confirmation", True)
         Using f = Ouvrir()
             Assert.Equal("True True False", Options(f, Sub(d)
-                                                        CType(d.Controls.Find("ca_Icones", True)(0), CheckBox).Checked = False
-                                                        CType(d.Controls.Find("ca_Autosize", True)(0), CheckBox).Checked = True
+                                                        Champ(Of CheckBox)(d, "ca_Icones").Checked = False
+                                                        Champ(Of CheckBox)(d, "ca_Autosize").Checked = True
                                                         Cliquer(d, "bt_OK")
                                                     End Sub))
             Assert.False(Champ(Of DataGridView)(f, "Grille").Columns(0).Visible)
@@ -27,7 +27,7 @@ Public Class OptionsTests
         Assert.Equal({"Aleatoire=2", "Autosize=True", "Chemin0=" & Scr("alpha"), "Confirmation=True", "Icones=False"}, enregistrees)
         Using f = Ouvrir()
             Assert.Equal("True False True", Options(f, Sub(d)
-                                                        CType(d.Controls.Find("ca_Confirmation", True)(0), CheckBox).Checked = False
+                                                        Champ(Of CheckBox)(d, "ca_Confirmation").Checked = False
                                                         Cliquer(d, "bt_Annuler")
                                                     End Sub))
         End Using
@@ -39,9 +39,10 @@ Public Class OptionsTests
         Reset()
         Using f = Ouvrir()
             Dim ordre = Champ(Of ComboBox)(f, "Ordre")
-            For Each debut In {"Sequence:", "Random (filtered):", "Random:"}
-                ordre.SelectedIndex = Array.IndexOf({"Sequence:", "Random (filtered):", "Random:"}, debut)
-                Assert.StartsWith(debut, Champ(Of ToolTip)(f, "Descriptions").GetToolTip(Champ(Of PictureBox)(f, "Info_ordre")))
+            Dim debuts = {"Sequence:", "Random (filtered):", "Random:"}
+            For i = 0 To 2
+                ordre.SelectedIndex = i
+                Assert.StartsWith(debuts(i), Champ(Of ToolTip)(f, "Descriptions").GetToolTip(Champ(Of PictureBox)(f, "Info_ordre")))
             Next
         End Using
     End Sub
@@ -52,7 +53,7 @@ Public Class OptionsTests
                          Using f = Ouvrir()
                              Dim options = ""
                              Dialogue(Sub(d)
-                                          options = d.Controls.Find("ca_Icones", True)(0).Text
+                                          options = Champ(Of CheckBox)(d, "ca_Icones").Text
                                           Cliquer(d, "bt_Annuler")
                                       End Sub)
                              Touche(f, Keys.Control Or Keys.O)

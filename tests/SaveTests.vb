@@ -4,8 +4,7 @@ Public Class SaveTests
     Public Sub OK_rewrites_the_list_in_grid_order_and_resets_the_launch_state()
         Reset("Chemin0", Scr("alpha"), "Chemin1", Scr("beta"), "Chemin5", Path.Combine(Dossier, "gone.scr"), "0", "0", "1", "1", "Actuel", 1, "Aleatoire", 2)
         Using f = Ouvrir()
-            Dim grille = Champ(Of DataGridView)(f, "Grille")
-            grille.CurrentCell = grille.Rows(1).Cells(1)
+            Selectionner(f, 1)
             Touche(f, Keys.Control Or Keys.U)
             Champ(Of ComboBox)(f, "Ordre").SelectedIndex = 1
             Touche(f, Keys.Enter)
@@ -21,7 +20,7 @@ Public Class SaveTests
         Reset("Chemin0", Scr("alpha"), "Chemin1", Scr("beta"), "Aleatoire", 2)
         Dim avant = Valeurs()
         Using f = Ouvrir()
-            Champ(Of DataGridView)(f, "Grille").CurrentCell = Champ(Of DataGridView)(f, "Grille").Rows(0).Cells(1)
+            Selectionner(f, 0)
             Cliquer(f, "bt_Supprimer")
             Champ(Of ComboBox)(f, "Ordre").SelectedIndex = 0
             Cliquer(f, "bt_Annuler")
