@@ -619,6 +619,9 @@ Public Class Main
         End If
 
         Grille.Rows.RemoveAt(Grille.SelectedRows.Item(0).Index)
+        ' Mono raises SelectionChanged while the removed row still counts, so the buttons are
+        ' computed again from the new selection.
+        Grille_SelectionChanged(sender, Nothing)
 
         If My.Settings.Autosize Then Redimensionnement_auto()
     End Sub

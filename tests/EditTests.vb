@@ -46,13 +46,13 @@ Public Class EditTests
 
     <Fact>
     Public Sub Modify_replaces_the_selected_entry_and_Remove_deletes_it_unless_refused()
-        Reset("Chemin0", Scr("alpha"), "Chemin1", Scr("beta"), "Confirmation", True)
+        Reset("Chemin0", Scr("alpha"), "Chemin1", Scr("beta"), "Chemin2", Scr("delta"), "Confirmation", True)
         Using f = Ouvrir()
             Dim grille = Champ(Of DataGridView)(f, "Grille")
             Selectionner(f, 0)
             Choisir(Scr("gamma"))
             Cliquer(f, "bt_Modifier")
-            Assert.Equal({Scr("gamma"), Scr("beta")}, Lignes(f))
+            Assert.Equal({Scr("gamma"), Scr("beta"), Scr("delta")}, Lignes(f))
             Dim question = ""
             Dialogue(Sub(m)
                          question = Texte(m)
@@ -60,10 +60,16 @@ Public Class EditTests
                      End Sub)
             Touche(f, Keys.Delete)
             Assert.Equal("Remove the screensaver from the list, are you sure?", question)
-            Assert.Equal(2, grille.Rows.Count)
+            Assert.Equal(3, grille.Rows.Count)
+            Dialogue(Sub(m) m.DialogResult = DialogResult.Yes)
+            Cliquer(f, "bt_Supprimer")
+            Assert.Equal({Scr("beta"), Scr("delta")}, Lignes(f))
+            Assert.False(Champ(Of Button)(f, "bt_Monter").Enabled)
+            Selectionner(f, 1)
             Dialogue(Sub(m) m.DialogResult = DialogResult.Yes)
             Cliquer(f, "bt_Supprimer")
             Assert.Equal({Scr("beta")}, Lignes(f))
+            Assert.False(Champ(Of Button)(f, "bt_Descendre").Enabled)
         End Using
     End Sub
 
