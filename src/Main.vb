@@ -255,6 +255,18 @@ Public Class Main
         Return Infos
     End Function
 
+    ''' <summary>
+    ''' Opens a document or an address with the desktop's program. Mono never hands
+    ''' Process.Start(document) on to xdg-open, so on Unix xdg-open is started with it directly.
+    ''' </summary>
+    Private Sub Ouvrir(ByVal Document As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & Document & """")
+        Else
+            Process.Start(Document)
+        End If
+    End Sub
+
 #End Region
 
     Private Sub Main_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Click, lbl_Consigne.Click, lbl_slash.Click
@@ -511,7 +523,7 @@ Public Class Main
                 Case Keys.Delete
                     If bt_Supprimer.Enabled Then bt_Supprimer_Click(sender, Nothing)
                 Case Keys.F1
-                    If IO.File.Exists(Application.StartupPath & "\RS_FAQ.mht") Then Process.Start(Application.StartupPath & "\RS_FAQ.mht")
+                    If IO.File.Exists(Application.StartupPath & IO.Path.DirectorySeparatorChar & "RS_FAQ.mht") Then Ouvrir(Application.StartupPath & IO.Path.DirectorySeparatorChar & "RS_FAQ.mht")
             End Select
         End If
     End Sub
@@ -753,7 +765,7 @@ Public Class Main
     End Sub
 
     Private Sub Logo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Logo.Click
-        Process.Start("http://artist.example/")
+        Ouvrir("http://artist.example/")
     End Sub
 
     ''' <summary>

@@ -1,4 +1,4 @@
-''' <summary>The Options dialog, the launch order box, the language and the window's size.</summary>
+''' <summary>The Options dialog, the launch order box, the language, the window's size, F1 and the logo.</summary>
 Public Class OptionsTests
     ''' <summary>Opens Options with Ctrl+O, notes its three boxes, then lets reponse answer it.</summary>
     Private Shared Function Options(f As Main, reponse As Action(Of Form)) As String
@@ -78,5 +78,23 @@ Public Class OptionsTests
         Using f = Ouvrir()
             Assert.Equal(f.MinimumSize.Height + 2 * 19, f.Height)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub F1_and_a_click_on_the_logo_hand_the_FAQ_and_the_page_to_the_browser()
+        Reset()
+        Environment.SetEnvironmentVariable("BROWSER", Scr("navigateur"))
+        Try
+            Using f = Ouvrir()
+                Touche(f, Keys.F1)
+                Lancements(1)
+                Evenement(Champ(Of PictureBox)(f, "Logo"), "OnClick", EventArgs.Empty)
+                Dim ici = " " & Environment.CurrentDirectory
+                Assert.Equal({"navigateur " & Path.Combine(Application.StartupPath, "RS_FAQ.mht") & ici, "navigateur http://artist.example/" & ici}, Lancements(2))
+                Assert.True(f.Visible)
+            End Using
+        Finally
+            Environment.SetEnvironmentVariable("BROWSER", Nothing)
+        End Try
     End Sub
 End Class

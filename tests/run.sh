@@ -6,11 +6,14 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 dotnet build tests -nologo -v q
 gcc -shared -fPIC -o stubs/libshell32.so stubs/shell32.c
-runner="$(dotnet nuget locals global-packages --list | sed 's/^[^:]*: *//')/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
+# The runner is copied beside the built program and RS_FAQ.mht, so that Application.StartupPath
+# is the program's own folder, as when the system starts it.
+out=tests/bin/Debug/net48
+cp -n "$(dotnet nuget locals global-packages --list | sed 's/^[^:]*: *//')"/xunit.runner.console/2.9.3/tools/net48/* "$out"
 home="$(mktemp -d)"
 Xvfb -displayfd 3 -screen 0 1280x1024x24 -nolisten tcp -noreset 3>"$home/display" 2>/dev/null &
 xvfb=$!
 trap 'kill $xvfb; wait $xvfb' EXIT
 while [ ! -s "$home/display" ]; do sleep 0.1; done
 DISPLAY=":$(cat "$home/display")" HOME="$home" LD_LIBRARY_PATH="$PWD/stubs" MONO_IOMAP=all \
-    mono "$runner" tests/bin/Debug/net48/RandomScreensaver2.Tests.dll -appdomains denied -parallel none -noshadow "$@"
+    mono "$out/xunit.console.exe" "$out/RandomScreensaver2.Tests.dll" -appdomains denied -parallel none -noshadow "$@"
