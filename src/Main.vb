@@ -3,7 +3,7 @@ Imports Microsoft.Win32
 ''' <summary>
 ''' Settings form for the screensaver list, also used as the launcher for /s and /p. All state sits
 ''' in the registry key at Chemin_registre: values Chemin0..ChemineN hold the paths in list order,
-''' Actuel holds the next index for sequence mode, single-digit names mark entries already shown in
+''' Actuel holds the next index for sequence mode, numeric names mark entries already shown in
 ''' filtered random mode, and Aleatoire, Icones, Confirmation, Autosize and Agrandir hold the
 ''' options.
 ''' </summary>
@@ -100,7 +100,10 @@ Public Class Main
 
             If IO.File.Exists(fichier) Then
                 icone = ExtractIconFromExe(fichier, grande_taille)
-                If icone IsNot Nothing Then bmicone = icone.ToBitmap
+                If icone IsNot Nothing Then
+                    bmicone = icone.ToBitmap
+                    icone.Dispose()
+                End If
             End If
 
             Return bmicone
@@ -194,8 +197,8 @@ Public Class Main
 
                 'Décompte du nombre d'entrées RND ayant été déjà tentées
                 For Each Autre_cle In Registre_preview.GetValueNames
-                    ' The pattern "#" matches a name made of exactly one digit.
-                    If Autre_cle Like "#" Then nombre_entrees_rnd += 1
+                    ' A mark is a name that is a number (0, 1, ... 10, 11).
+                    If IsNumeric(Autre_cle) Then nombre_entrees_rnd += 1
                 Next
 
                 ' After a full cycle all the marks are deleted, so every entry becomes available
@@ -204,7 +207,7 @@ Public Class Main
                     'Tous les programmes ont déjà été lancés, donc on efface tous les résultats de RND...
                     nombre_entrees_rnd = 0
                     For Each Autre_cle In Registre_preview.GetValueNames
-                        If Autre_cle Like "#" Then Registre_preview.DeleteValue(Autre_cle)
+                        If IsNumeric(Autre_cle) Then Registre_preview.DeleteValue(Autre_cle)
                     Next
                 End If
 
@@ -216,7 +219,7 @@ Public Class Main
                     ' because after the reset above fewer indices are marked than there are rows.
                     ProgrammeALancer = Convert.ToInt32(Math.Floor(rnd.[Next]((0), Grille.Rows.Count)))
                     For Each Autre_cle In Registre_preview.GetValueNames
-                        If Autre_cle Like "#" Then
+                        If IsNumeric(Autre_cle) Then
                             If CType(Autre_cle, Integer) = ProgrammeALancer Then
                                 essai_rnd = False
                             End If
@@ -619,7 +622,11 @@ Public Class Main
         'Mode monofichier
         Charger_scr.Multiselect = False
         If Charger_scr.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Grille.SelectedRows.Item(0).SetValues(definir_image(Charger_scr.FileName, False), Charger_scr.FileName)
+            If Charger_scr.FileName.Contains(Application.ExecutablePath.Remove(0, Application.ExecutablePath.LastIndexOf(IO.Path.DirectorySeparatorChar))) Then
+                MsgBox(Erreur_abyme, MsgBoxStyle.Exclamation)
+            Else
+                Grille.SelectedRows.Item(0).SetValues(definir_image(Charger_scr.FileName, False), Charger_scr.FileName)
+            End If
         End If
         ' Multiselect was turned off only for the Modify dialog and is restored for Add.
         Charger_scr.Multiselect = True
@@ -696,7 +703,7 @@ Public Class Main
         For Each Cle In Clerg.GetValueNames
             ' The filtered-mode marks are cleared as well, since their indices may refer to other
             ' entries once the list is rewritten.
-            If Cle.ToLower Like "chemin*" Or Cle Like "#" Then Clerg.DeleteValue(Cle)
+            If Cle.ToLower Like "chemin*" Or IsNumeric(Cle) Then Clerg.DeleteValue(Cle)
         Next
 
         For Each Ligne In Grille.Rows

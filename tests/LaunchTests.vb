@@ -20,6 +20,15 @@ Public Class LaunchTests
         Dim vus = Lancer_s(6)
         Assert.Equal({"alpha", "beta", "gamma"}, vus.Take(3).OrderBy(Function(x) x))
         Assert.Equal({"alpha", "beta", "gamma"}, vus.Skip(3).OrderBy(Function(x) x))
+        ' Marks of two digits count as well: entry 10 is the last one left, then a new cycle starts.
+        Dim entrees As New List(Of Object) From {"Aleatoire", 1}
+        For i = 0 To 10
+            entrees.AddRange({"Chemin" & i, Scr("e" & i)})
+            If i < 10 Then entrees.AddRange({i.ToString(), i.ToString()})
+        Next
+        Reset(entrees.ToArray())
+        Assert.Equal("e10", Lancer_s(2)(0))
+        Assert.Single(Valeurs().Where(Function(v) Char.IsDigit(v(0))))
     End Sub
 
     <Fact>

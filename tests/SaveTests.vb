@@ -2,7 +2,7 @@
 Public Class SaveTests
     <Fact>
     Public Sub OK_rewrites_the_list_in_grid_order_and_resets_the_launch_state()
-        Reset("Chemin0", Scr("alpha"), "Chemin1", Scr("beta"), "Chemin5", Path.Combine(Dossier, "gone.scr"), "0", "0", "1", "1", "Actuel", 1, "Aleatoire", 2)
+        Reset("Chemin0", Scr("alpha"), "Chemin1", Scr("beta"), "Chemin5", Path.Combine(Dossier, "gone.scr"), "0", "0", "10", "10", "Actuel", 1, "Aleatoire", 2)
         Using f = Ouvrir()
             Selectionner(f, 1)
             Touche(f, Keys.Control Or Keys.U)
