@@ -46,7 +46,6 @@ Public Class Main
         Dim hIconEx() As IntPtr = {IntPtr.Zero}
         Dim hIconShared() As IntPtr = {IntPtr.Zero}
         Dim icoCount As Integer = 0
-        Dim ico As System.Drawing.Icon
 
         Try
             If large Then
@@ -58,8 +57,7 @@ Public Class Main
                 Dim tmpIco As System.Drawing.Icon = System.Drawing.Icon.FromHandle(hIconShared(0))
                 ' Icon.FromHandle does not own the handle, so a clone is returned before the
                 ' Finally block destroys every extracted handle, including the unused size.
-                ico = CType(tmpIco.Clone(), System.Drawing.Icon)
-                Return ico
+                Return CType(tmpIco.Clone(), System.Drawing.Icon)
             End If
             Return Nothing
         Catch ex As Exception
@@ -215,9 +213,9 @@ Public Class Main
                 Do
                     'Choix du premier programme à essayer dans la liste :
                     essai_rnd = True
-                    ' Next(0, n) returns 0..n-1, so Math.Floor has no effect. The loop ends
-                    ' because after the reset above fewer indices are marked than there are rows.
-                    ProgrammeALancer = Convert.ToInt32(Math.Floor(rnd.[Next]((0), Grille.Rows.Count)))
+                    ' Next(0, n) returns 0..n-1. The loop ends because after the reset above
+                    ' fewer indices are marked than there are rows.
+                    ProgrammeALancer = rnd.Next(0, Grille.Rows.Count)
                     For Each Autre_cle In Registre_preview.GetValueNames
                         If IsNumeric(Autre_cle) Then
                             If CType(Autre_cle, Integer) = ProgrammeALancer Then
@@ -235,7 +233,7 @@ Public Class Main
             Case 2 'Si c'est un scénario aléatoire : Lancement d'un preview au chemin choisi au hasard :
                 'Tirage au hasard du programme à lancer
                 rnd = New System.Random
-                ProgrammeALancer = Convert.ToInt32(Math.Floor(rnd.[Next]((0), Grille.Rows.Count)))
+                ProgrammeALancer = rnd.Next(0, Grille.Rows.Count)
 
                 'Lancement de l'écran de veille
                 Process.Start(Grille.Rows.Item(ProgrammeALancer).Cells(1).Value.ToString)
@@ -377,7 +375,7 @@ Public Class Main
 
                     rnd = New System.Random
 
-                    Apercu = Convert.ToInt32(Math.Floor(rnd.Next(0, Grille.Rows.Count)))
+                    Apercu = rnd.Next(0, Grille.Rows.Count)
 
                     Shell("""" & Grille.Rows(Apercu).Cells(1).Value.ToString & """ /p " & My.Application.CommandLineArgs(1), AppWinStyle.NormalNoFocus, False)
                     Cle_Registre_RS.Close()
@@ -714,7 +712,7 @@ Public Class Main
         ' Sequence mode restarts at the first entry after every save.
         Clerg.SetValue("Actuel", 0) 'Réinitialisation de la position de l'écran de veille pour le mode séquentiel de RS2
         Maximise = (Me.WindowState = FormWindowState.Maximized) And (Not My.Settings.Autosize) 'Les deux conditions sont requises simultanément pour être prises en compte
-        Clerg.SetValue("Agrandir", (Maximise)) 'Agrandissement maximal au prochain lancement
+        Clerg.SetValue("Agrandir", Maximise) 'Agrandissement maximal au prochain lancement
         ' This index is read back as My.Settings.Aleatoire, so the item order in Ordre must match
         ' the cases in Mode_Apercu.
         Clerg.SetValue("Aleatoire", Ordre.SelectedIndex)
