@@ -74,7 +74,7 @@ Public Class f_Options
     ''' One handler for all three boxes puts back the grey italic placeholder text.
     ''' </summary>
     Private Sub Options_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
-        ca_Confirmation.MouseLeave, ca_Icones.MouseLeave, ca_Autosize.MouseLeave, ca_Autosize.MouseLeave
+        ca_Confirmation.MouseLeave, ca_Icones.MouseLeave, ca_Autosize.MouseLeave
         'Le label "description" retrouve ses propriétés par défaut une fois que le curseur a quitté l'élément
         lbl_Description.Font = Inactif
         lbl_Description.ForeColor = SystemColors.GrayText
