@@ -131,13 +131,13 @@ Public Class Main
         If Me.Grille.Rows.Count <= 0 Then
             Me.Height = Me.MinimumSize.Height
         Else
-            ' The form grows by 19 px per row after the first, matching RowTemplate.Height, and is
-            ' capped at 90% of the working area height. For example, with a minimum height of 243
-            ' and 5 rows the height is 243 + 4*19 = 319.
-            If MinimumSize.Height + 19 * (Grille.Rows.Count - 1) > My.Computer.Screen.WorkingArea.Height * 9 / 10 Then
+            ' The form grows by one row height (19 px) per row after the first, and is capped at
+            ' 90% of the working area height. For example, with a minimum height of 243 and 5 rows
+            ' the height is 243 + 4*19 = 319.
+            If MinimumSize.Height + Grille.RowTemplate.Height * (Grille.Rows.Count - 1) > My.Computer.Screen.WorkingArea.Height * 9 / 10 Then
                 Me.Height = My.Computer.Screen.WorkingArea.Height * 9 / 10
             Else
-                Me.Height = MinimumSize.Height + 19 * (Grille.Rows.Count - 1)
+                Me.Height = MinimumSize.Height + Grille.RowTemplate.Height * (Grille.Rows.Count - 1)
             End If
         End If
 
