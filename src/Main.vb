@@ -2,7 +2,7 @@ Imports Microsoft.Win32
 
 ''' <summary>
 ''' Settings form for the screensaver list, also used as the launcher for /s and /p. All state sits
-''' in the registry key at Chemin_registre: values Chemin0..ChemineN hold the paths in list order,
+''' in the registry key at Chemin_registre: values Chemin0..CheminN hold the paths in list order,
 ''' Actuel holds the next index for sequence mode, numeric names mark entries already shown in
 ''' filtered random mode, and Aleatoire, Icones, Confirmation, Autosize and Agrandir hold the
 ''' options.
@@ -168,7 +168,7 @@ Public Class Main
         'Lancement (ou pas) du preview ici en fonction du mode choisi
         Select Case My.Settings.Aleatoire
             Case 0 'Si scénario séquentiel = lancer selon l'ordre de la liste :
-                'D'abos, lecture de la position actuelle dans le Registre
+                'D'abord, lecture de la position actuelle dans le Registre
                 ProgrammeALancer = My.Computer.Registry.GetValue(Cle_Regedit, "Actuel", 0)
                 ' Actuel can point past the end after the list has shrunk. Any out-of-range value
                 ' restarts at the first entry.
@@ -705,7 +705,7 @@ Public Class Main
         Next
 
         For Each Ligne In Grille.Rows
-            ' Names are rebuilt as Chemin0..ChemineN-1 in grid order, and Main_Load reads them
+            ' Names are rebuilt as Chemin0..Chemin(N-1) in grid order, and Main_Load reads them
             ' back in that order.
             Clerg.SetValue("Chemin" + Ligne.Index.ToString, Ligne.Cells(1).Value)
         Next
