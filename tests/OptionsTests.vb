@@ -51,13 +51,12 @@ Public Class OptionsTests
     Public Sub A_French_locale_keeps_the_French_texts_and_any_other_shows_the_English_ones()
         Dim textes = Function()
                          Using f = Ouvrir()
-                             Dim options = ""
-                             Dialogue(Sub(d)
-                                          options = Champ(Of CheckBox)(d, "ca_Icones").Text
-                                          Cliquer(d, "bt_Annuler")
-                                      End Sub)
-                             Touche(f, Keys.Control Or Keys.O)
-                             Return Champ(Of Button)(f, "bt_Ajouter").Text & " | " & options
+                             Dim icones = ""
+                             Options(f, Sub(d)
+                                            icones = Champ(Of CheckBox)(d, "ca_Icones").Text
+                                            Cliquer(d, "bt_Annuler")
+                                        End Sub)
+                             Return Champ(Of Button)(f, "bt_Ajouter").Text & " | " & icones
                          End Using
                      End Function
         Reset()
